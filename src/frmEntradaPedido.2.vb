@@ -8,7 +8,7 @@ Partial Public Class frmEntradaPedido
     Private _dbConnection As Utilidades.ConexionBD
     Private _orderNumber As Long
 
-    Private Sub ExportOrderToFile()
+    Private Sub ExportOrderToFile() Handles ButtonConfirmOrder.Click
         Dim RemitenteCodigo As String = ""
         Dim RemitenteReferencia As String = ""
         Dim DestinatarioCodigo As String = ""

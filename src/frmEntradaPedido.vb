@@ -36,6 +36,12 @@ Partial Public Class frmEntradaPedido
     Friend WithEvents ButtonConfirmOrder As System.Windows.Forms.Button
 
 #Region "Constructores"
+    ''' <summary>Opens the screen on an order, with the connection it is read through.</summary>
+    Public Sub New(ByVal conexion As Utilidades.ConexionBD, ByVal numeroPedido As Long)
+        InitializeComponent()
+        _dbConnection = conexion
+        _orderNumber = numeroPedido
+    End Sub
 #End Region
 
 #Region "Destructores"
@@ -67,7 +73,7 @@ Partial Public Class frmEntradaPedido
     ''' <summary>
     ''' Records the starting size that later scaling is measured against.
     ''' </summary>
-    Private Sub RememberFormSize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RememberFormSize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         _X = Me.Width
         _Y = Me.Height
     End Sub
@@ -78,7 +84,7 @@ Partial Public Class frmEntradaPedido
     ''' <summary>
     ''' Scales the controls from the last recorded size to the size the form has just been given.
     ''' </summary>
-    Private Sub ApplyFormScale(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ApplyFormScale(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ResizeEnd
         Dim iAltura, iLongitud As Double
 
         ' The new size must be read before the form is set back below, or it would be lost.
@@ -98,7 +104,7 @@ Partial Public Class frmEntradaPedido
         _Y = Me.Height
     End Sub
 
-    Private Sub HandleFormResize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormResize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Dim iAltura, iLongitud As Double
 
         ' Scales only when the window state, as an integer, matches this flag value. In any other

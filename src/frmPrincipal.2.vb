@@ -60,16 +60,16 @@ Partial Public Class frmPrincipal
                     _database.Insert_BD_Local(StringTable.GetString(27683), query2, _keyField, _useTransaction, "")
                     idPedido += ColumnOffsets.GetFlagValue(9644)
                 Else
-                    If AppData.MenuDescription.Contains(StringTable.GetString(7806)) Or AppData.MenuDescription.Contains(StringTable.GetString(7827)) Or AppData.MenuDescription.Contains(StringTable.GetString(7846)) Or AppData.MenuDescription.Contains(StringTable.GetString(5096)) Then
+                    If AppData.Complementos_Series_Prioridad.Contains(StringTable.GetString(7806)) Or AppData.Complementos_Series_Prioridad.Contains(StringTable.GetString(7827)) Or AppData.Complementos_Series_Prioridad.Contains(StringTable.GetString(7846)) Or AppData.Complementos_Series_Prioridad.Contains(StringTable.GetString(5096)) Then
                         Dim MenuEnglobador As List(Of Object) = r.Cells.Item(StringTable.GetString(22655)).Tag
                         For Each m As AppData.OrderItem In MenuEnglobador
-                            If m.Id > ColumnOffsets.GetNumber(9648) Then
+                            If m.dImporte > ColumnOffsets.GetNumber(9648) Then
                                 query2 = StringTable.GetString(27621) & idPedidoId & StringTable.GetString(14175)
                                 query2 = query2 & StringTable.GetString(27636) & r.Cells.Item(StringTable.GetString(24833)).Value & StringTable.GetString(14175)
-                                query2 = query2 & StringTable.GetString(14371) & CStr(AppData.GetItemId(_database, CLng(m.BusinessId), m.Quantity)) & StringTable.GetString(14175)
+                                query2 = query2 & StringTable.GetString(14371) & CStr(AppData.ObtenerCodigoFraccion(_database, CLng(m.sCodigo), m.sTarifa)) & StringTable.GetString(14175)
                                 query2 = query2 & StringTable.GetString(27655) & idPedido & StringTable.GetString(14175)
-                                Dim queryMenu As String = StringTable.GetString(27664) & m.Id & StringTable.GetString(14175)
-                                queryMenu = queryMenu & StringTable.GetString(27704) & m.Quantity & StringTable.GetString(14175)
+                                Dim queryMenu As String = StringTable.GetString(27664) & m.dImporte & StringTable.GetString(14175)
+                                queryMenu = queryMenu & StringTable.GetString(27704) & m.sTarifa & StringTable.GetString(14175)
 
                                 _database.Insert_BD_Local(StringTable.GetString(27683), query2 & queryMenu, _keyField, _useTransaction, "")
                                 idPedido += ColumnOffsets.GetFlagValue(9656)

@@ -83,12 +83,12 @@ Partial Public Class frmPrincipal
 
     End Sub
 
-    Private Sub ShowVersion(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowVersion(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         Me.HintLabel.Text = Reflection.Assembly.GetExecutingAssembly.GetName.Name
         Me.HintLabel.Visible = ColumnOffsets.GetFlagValue(9700) <> 0
     End Sub
 
-    Private Sub SaveOrderAndClose(sender As Object, e As EventArgs) Handles btnGuardar.Click
+    Private Sub SaveOrderAndClose(sender As Object, e As EventArgs) Handles SaveButton.Click
         Me.GuardarPedido(StringTable.GetString(1320))
         _exitStatus = MainFormStore.MainForm
         Me.Close()

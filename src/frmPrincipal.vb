@@ -57,14 +57,14 @@ Partial Class frmPrincipal
     ''' <summary>
     ''' Closing through this button records the main form as the exit status.
     ''' </summary>
-    Private Sub ExitButtonClick(sender As Object, e As EventArgs)
+    Private Sub ExitButtonClick(sender As Object, e As EventArgs) Handles CancelButton.Click
         ' This is assigned before Close so the value is already set when the FormClosing and
         ' FormClosed events run.
         _exitStatus = AppCore.MainFormStore.MainForm
         Close()
     End Sub
 
-    Private Sub InitializeScreen(sender As Object, e As EventArgs)
+    Private Sub InitializeScreen(sender As Object, e As EventArgs) Handles MyBase.Load
         ' KeyPreview is true only when this flag is non-zero. When it is true, the form receives
         ' key events before the focused control, so FormKeyDown also sees keys typed into the text
         ' boxes.
@@ -75,5 +75,30 @@ Partial Class frmPrincipal
         ' The connection object is created before PantallaInicial is called.
         _database = New Utilidades.ConexionBD(AppCore.AppData.ConnectionString)
         PantallaInicial()
+    End Sub
+
+    ''' <summary>
+    ''' Puts the screen in its starting state: no order lines, the calendar on today and the input
+    ''' box empty and active.
+    ''' </summary>
+    Private Sub PantallaInicial()
+        OrdersGrid.Rows.Clear()
+        OrderCalendar.SetDate(Date.Today)
+        InputTextBox.Clear()
+        ActiveControl = InputTextBox
+    End Sub
+
+    ''' <summary>
+    ''' Enter opens the order entry for the number typed in the input box; F5 builds the report.
+    ''' </summary>
+    Private Sub FormKeyDown(sender As Object, e As KeyEventArgs)
+        Dim numeroPedido As Long
+        If e.KeyCode = Keys.Enter AndAlso Long.TryParse(InputTextBox.Text, numeroPedido) Then
+            Using entrada As New frmEntradaPedido(_database, numeroPedido)
+                entrada.ShowDialog(Me)
+            End Using
+        ElseIf e.KeyCode = Keys.F5 Then
+            GenerateReport()
+        End If
     End Sub
 End Class

@@ -58,7 +58,7 @@ Namespace My
     End Class
 End Namespace
 
-Namespace Global.AppCore
+Namespace My
     
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _

@@ -1,0 +1,17 @@
+Imports AppCore
+Imports Microsoft.Reporting.WinForms
+
+''' <summary>
+''' The report screen: shows the rows of the Informes table through the report viewer.
+''' </summary>
+Public Class frmGrafico
+
+    Private Sub CargarInforme(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        If AppData.cConexion.State = ConnectionState.Closed Then AppData.cConexion.Open()
+        Dim datos As New InformesDataSet()
+        datos.Informes.Load(New Utilidades.ConexionBD(AppData.cConexion).ConsultaBD_DataTableReader("SELECT * FROM Informes"))
+        Me.crvwGrafico.LocalReport.DataSources.Add(New ReportDataSource("Informes", datos.Informes))
+        Me.crvwGrafico.RefreshReport()
+    End Sub
+
+End Class
