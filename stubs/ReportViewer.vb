@@ -7,7 +7,7 @@ Namespace Microsoft.Reporting.WinForms
     Public Class ReportViewer
         Inherits UserControl
 
-        Private ReadOnly _rejilla As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True}
+        Private ReadOnly _rejilla As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False}
 
         Public Sub New()
             Controls.Add(_rejilla)
