@@ -1,7 +1,8 @@
 #!/usr/bin/env bash
-# Starts MariaDB for Pedidos on loopback (port 3306) with lower_case_table_names=1, creates the
-# program's database (pedidos) and the tests' database (pedidos_test) with the user pedidos and
-# loads db/schema.sql into both. Running it again leaves a running server and its data as they are.
+# Starts MariaDB for Pedidos on loopback, port 3307 (beside any MariaDB of the system), with
+# lower_case_table_names=1, creates the program's database (pedidos) and the tests' database
+# (pedidos_test) with the user pedidos and loads db/schema.sql into both. Running it again leaves
+# a running server and its data as they are.
 set -euo pipefail
 here=$(cd "$(dirname "$0")" && pwd)
 dir=${PEDIDOS_DB_DIR:-/tmp/pedidos-mariadb}
@@ -13,7 +14,7 @@ socket=$dir/mysqld.sock
 pid-file=$dir/mysqld.pid
 log-error=$dir/mysqld.err
 bind-address=127.0.0.1
-port=3306
+port=3307
 lower_case_table_names=1
 character-set-server=utf8mb4
 user=$(id -un)
