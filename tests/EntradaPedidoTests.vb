@@ -123,6 +123,27 @@ Public Class EntradaPedidoTests
     End Sub
 
     <Fact>
+    Public Sub MaximizarEscalaDesdeElTamañoRecordado()
+        Using formulario = Entrada()
+            Dim tamaño = formulario.Size, boton = formulario.ButtonConfirmOrder.Bounds
+            ' Maximized through the window manager, as a user does it.
+            formulario.Text = Guid.NewGuid().ToString()
+            For i = 1 To 10
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Next
+            Process.Start("wmctrl", "-r " & formulario.Text & " -b add,maximized_vert,maximized_horz").WaitForExit()
+            Dim limite = Date.Now.AddSeconds(5)
+            While formulario.Size = tamaño AndAlso Date.Now < limite
+                Application.DoEvents()
+            End While
+            Dim fx = formulario.Width / tamaño.Width, fy = formulario.Height / tamaño.Height
+            Assert.True(fx > 1 AndAlso fy > 1)
+            Assert.Equal(New Rectangle(CInt(boton.Left * fx), CInt(boton.Top * fy), CInt(boton.Width * fx), CInt(boton.Height * fy)), formulario.ButtonConfirmOrder.Bounds)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ReducirResolucionEncogeElFormularioYSusControles()
         Using formulario = Entrada()
             Dim tamaño = formulario.Size, boton = formulario.ButtonConfirmOrder.Bounds
