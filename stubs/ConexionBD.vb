@@ -1,6 +1,5 @@
 ' Stand-in for the maker's database library Utilidades, which can't be had: it hands each call on
 ' to MySqlConnector and runs the SQL it is given as it is given.
-Imports System.Data
 Imports MySqlConnector
 
 Namespace Utilidades
