@@ -92,8 +92,7 @@ Partial Public Class frmEntradaPedido
             apellidos = If(IsDBNull(DR.Item("Apellidos")), "", DR.Item("Apellidos").ToString())
             DirCodigoPostal = If(IsDBNull(DR.Item("dircodigopostal")), "", DR.Item("dircodigopostal").ToString())
             Codigo = If(IsDBNull(DR.Item("matrCódigo")), "", DR.Item("matrCódigo").ToString())
-            ' A null quantity makes Convert.ToInt32 throw, so it never reaches the range check.
-            Cantidad = Convert.ToInt32(DR.Item("Candaux"))
+            Cantidad = If(IsDBNull(DR.Item("Candaux")), 0, Convert.ToInt32(DR.Item("Candaux")))
             Peso = If(IsDBNull(DR.Item("peso")), 0D, Convert.ToDecimal(DR.Item("peso")))
 
             ' Quantity is written as four digits, so only 1 to 9999 fits. The reader is closed
@@ -102,7 +101,7 @@ Partial Public Class frmEntradaPedido
                 DR.Close()
                 Dim result1 As DialogResult = MessageBox.Show("Formato no válido para la cantidad en un registro del archivo. No puede realizarse la exportación.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
-            ElseIf Peso < 0 OrElse Peso > 999.999D Then
+            ElseIf Peso < 0 OrElse Peso > 99.99999D Then
                 DR.Close()
                 Dim result1 As DialogResult = MessageBox.Show("Formato no válido para el peso en un registro del archivo. No puede realizarse la exportación.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub

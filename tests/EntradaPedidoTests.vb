@@ -83,10 +83,10 @@ Public Class EntradaPedidoTests
 
     <Theory>
     <InlineData(" ", 1, "1", "No puede realizarse la exportación sin referencia")>
-    <InlineData("REF-1", 10000, "1", "Formato no válido para la cantidad")>
-    <InlineData("REF-1", 1, "1000", "Formato no válido para el peso")>
+    <InlineData("REF-1", Nothing, "1", "Formato no válido para la cantidad")>
+    <InlineData("REF-1", 1, "150", "Formato no válido para el peso")>
     <InlineData("REF-1", 0, Nothing, "No hay detalle de pedido")>
-    Public Sub CadaErrorMuestraSuMensajeYNoPideFichero(ByVal referencia As String, ByVal cantidad As Integer, ByVal peso As String, ByVal mensaje As String)
+    Public Sub CadaErrorMuestraSuMensajeYNoPideFichero(ByVal referencia As String, ByVal cantidad As Object, ByVal peso As String, ByVal mensaje As String)
         If peso Is Nothing Then
             Preparar(referencia)
         Else
