@@ -124,22 +124,43 @@ Public Class EntradaPedidoTests
     Public Sub MaximizarEscalaDesdeElTamañoRecordado()
         Using formulario = Entrada()
             Dim tamaño = formulario.Size, boton = formulario.ButtonConfirmOrder.Bounds
+            Dim escalado = Function()
+                               Dim fx = formulario.Width / tamaño.Width, fy = formulario.Height / tamaño.Height
+                               Return New Rectangle(CInt(boton.Left * fx), CInt(boton.Top * fy), CInt(boton.Width * fx), CInt(boton.Height * fy))
+                           End Function
             ' Maximized through the window manager, as a user does it.
             formulario.Text = Guid.NewGuid().ToString()
-            For i = 1 To 10
-                Application.DoEvents()
-                Threading.Thread.Sleep(50)
+            Dim wmctrl = Function(accion As String)
+                             Using proceso = Process.Start("wmctrl", "-r " & formulario.Text & " -b " & accion & ",maximized_vert,maximized_horz")
+                                 proceso.WaitForExit()
+                                 Return proceso.ExitCode = 0
+                             End Using
+                         End Function
+            ' Under openbox, Mono reads the maximized window's state as Normal at its Resize, so that
+            ' HandleFormResize does not scale, and raises ResizeEnd, as for any size change that it did
+            ' not make itself, only when the window's next X event arrives; ApplyFormScale scales
+            ' then. Where none came, the window is restored and maximized again, a bounded number of
+            ' times. The first remove also waits for openbox to know the window.
+            For intento = 1 To 10
+                Esperar(Function() wmctrl("remove"), 2000)
+                wmctrl("add")
+                If Esperar(Function() formulario.Width > tamaño.Width AndAlso formulario.ButtonConfirmOrder.Bounds = escalado(), 1000) Then Exit For
             Next
-            Process.Start("wmctrl", "-r " & formulario.Text & " -b add,maximized_vert,maximized_horz").WaitForExit()
-            Dim limite = Date.Now.AddSeconds(5)
-            While formulario.Size = tamaño AndAlso Date.Now < limite
-                Application.DoEvents()
-            End While
-            Dim fx = formulario.Width / tamaño.Width, fy = formulario.Height / tamaño.Height
-            Assert.True(fx > 1 AndAlso fy > 1)
-            Assert.Equal(New Rectangle(CInt(boton.Left * fx), CInt(boton.Top * fy), CInt(boton.Width * fx), CInt(boton.Height * fy)), formulario.ButtonConfirmOrder.Bounds)
+            Assert.True(formulario.Width > tamaño.Width AndAlso formulario.Height > tamaño.Height)
+            Assert.Equal(escalado(), formulario.ButtonConfirmOrder.Bounds)
         End Using
     End Sub
+
+    ''' <summary>Pumps messages until hecho holds or ms milliseconds pass; tells whether it held.</summary>
+    Private Shared Function Esperar(ByVal hecho As Func(Of Boolean), ByVal ms As Integer) As Boolean
+        Dim limite = Date.Now.AddMilliseconds(ms)
+        Do
+            If hecho() Then Return True
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop While Date.Now < limite
+        Return hecho()
+    End Function
 
     <Fact>
     Public Sub ReducirResolucionEncogeElFormularioYSusControles()
