@@ -47,8 +47,9 @@ Partial Public Class frmEntradaPedido
             "from Terceros t, Clientes c, Marcas M, Vig1 v " &
             "where t.terID = c.cliente and " &
                   "M.marca = t.terID and " &
-                  "v.vig1Codigo = M.vig1Codigo")
-        ' Only the first row is used, and the query has no order filter.
+                  "v.vig1Codigo = M.vig1Codigo and " &
+                  "m.tercero = @p0", _orderNumber)
+        ' Only the first row of this order's recipients is used.
         If DR.Read = True Then
             DestinatarioCodigo = If(IsDBNull(DR.Item("matrCódigo")), "", DR.Item("matrCódigo").ToString())
             DestinatarioReferencia = If(IsDBNull(DR.Item("vig1Referencia")), "", DR.Item("vig1Referencia").ToString())

@@ -74,10 +74,12 @@ Partial Public Class frmPrincipal
         Dim frmEsperar As New frmEspera(AppData.idiomaActual, gLOCALIZACION_grafico, gTAM_grafico, AppData.ColorHelper, AppData.ScreenHelper,
                                        AppData.AnimPicadoNubes_Beta, ColumnOffsets.GetFlagValue(9696) <> 0)
         frmEsperar.ShowDialog()
+        frmEsperar.Dispose()
 
         Dim grafico As New frmGrafico
         grafico.crvwGrafico.LocalReport.ReportEmbeddedResource = StringTable.GetString(13487)
         Dim result = grafico.ShowDialog()
+        grafico.Dispose()
         _exitStatus = MainFormStore.MainForm
         Me.Close()
 

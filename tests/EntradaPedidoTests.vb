@@ -12,15 +12,16 @@ Public Class EntradaPedidoTests
         Return formulario
     End Function
 
-    ''' <summary>One sender and recipient with the given reference, and the order's route lines.</summary>
+    ''' <summary>One sender and recipient with the given reference, and the order's route lines,
+    ''' beside an earlier order of another sender and recipient.</summary>
     Private Shared Sub Preparar(ByVal referencia As String, ParamArray lineas()() As Object)
         For Each tabla In {"Terceros", "Clientes", "Marcas", "Vig1", "RutasPedido"}
             Ejecutar("DELETE FROM " & tabla)
         Next
-        Ejecutar("INSERT INTO Terceros VALUES (@p0, 1, @p1, 'REM01')", Pedido, New Date(2026, 12, 1))
-        Ejecutar("INSERT INTO Clientes VALUES (@p0, @p1)", Pedido, New Date(2026, 12, 20))
-        Ejecutar("INSERT INTO Marcas VALUES (@p0, @p0, 5)", Pedido)
-        Ejecutar("INSERT INTO Vig1 VALUES (5, @p0)", referencia)
+        Ejecutar("INSERT INTO Terceros VALUES (7000, 1, NULL, 'OTRO'), (@p0, 1, @p1, 'REM01')", Pedido, New Date(2026, 12, 1))
+        Ejecutar("INSERT INTO Clientes VALUES (7000, NULL), (@p0, @p1)", Pedido, New Date(2026, 12, 20))
+        Ejecutar("INSERT INTO Marcas VALUES (7000, 7000, 4), (@p0, @p0, 5)", Pedido)
+        Ejecutar("INSERT INTO Vig1 VALUES (4, 'REF-OTRO'), (5, @p0)", referencia)
         For Each l In lineas
             Ejecutar("INSERT INTO RutasPedido (pedido, Nombre, Apellidos, dircodigopostal, matrCódigo, Candaux, peso) " &
                      "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)", Pedido, l(0), l(1), l(2), l(3), l(4), l(5))
