@@ -7,7 +7,6 @@ Imports Microsoft.Reporting.WinForms
 Public Class frmGrafico
 
     Private Sub CargarInforme(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        If AppData.cConexion.State = ConnectionState.Closed Then AppData.cConexion.Open()
         Dim datos As New InformesDataSet()
         datos.Informes.Load(New Utilidades.ConexionBD(AppData.cConexion).ConsultaBD_DataTableReader("SELECT * FROM Informes"))
         Me.crvwGrafico.LocalReport.DataSources.Add(New ReportDataSource("Informes", datos.Informes))
