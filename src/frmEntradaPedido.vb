@@ -67,15 +67,15 @@ Partial Public Class frmEntradaPedido
     ''' Last size the form was laid out at. Both start at 0 until RememberFormSize runs, and 0 is
     ''' then passed to CambiarTamaño as the old size.
     ''' </summary>
-    Private _X As Double
-    Private _Y As Double
+    Private _lastWidth As Double
+    Private _lastHeight As Double
 
     ''' <summary>
     ''' Records the starting size that later scaling is measured against.
     ''' </summary>
     Private Sub RememberFormSize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        _X = Me.Width
-        _Y = Me.Height
+        _lastWidth = Me.Width
+        _lastHeight = Me.Height
     End Sub
 
 #End Region
@@ -93,33 +93,33 @@ Partial Public Class frmEntradaPedido
 
         ' The form is put back to its previous size so that CambiarTamaño starts from the old
         ' layout. For example, going from 800x600 to 1024x768 passes both pairs of sizes.
-        Me.Width = _X
-        Me.Height = _Y
-        AppData.ScreenHelper.CambiarTamaño(Me, _X, _Y, iLongitud, iAltura, ColumnOffsets.GetFlagValue(3808) <> 0)
+        Me.Width = _lastWidth
+        Me.Height = _lastHeight
+        AppData.ScreenHelper.CambiarTamaño(Me, _lastWidth, _lastHeight, iLongitud, iAltura, ColumnOffsets.GetFlagValue(3808) <> 0)
 
 
         ' The resulting size becomes the baseline, so the next resize scales from here rather than
         ' from the original size.
-        _X = Me.Width
-        _Y = Me.Height
+        _lastWidth = Me.Width
+        _lastHeight = Me.Height
     End Sub
 
     Private Sub HandleFormResize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Dim iAltura, iLongitud As Double
 
         ' Scales only when the window state, as an integer, matches this flag value. In any other
-        ' state, _X and _Y are left unchanged.
+        ' state, _lastWidth and _lastHeight are left unchanged.
         If CInt(Me.WindowState) = ColumnOffsets.GetFlagValue(3812) Then
             iLongitud = Me.Width
             iAltura = Me.Height
 
-            Me.Width = _X
-            Me.Height = _Y
-            AppData.ScreenHelper.CambiarTamaño(Me, _X, _Y, iLongitud, iAltura, ColumnOffsets.GetFlagValue(3816) <> 0)
+            Me.Width = _lastWidth
+            Me.Height = _lastHeight
+            AppData.ScreenHelper.CambiarTamaño(Me, _lastWidth, _lastHeight, iLongitud, iAltura, ColumnOffsets.GetFlagValue(3816) <> 0)
 
 
-            _X = Me.Width
-            _Y = Me.Height
+            _lastWidth = Me.Width
+            _lastHeight = Me.Height
         End If
 
     End Sub
@@ -128,15 +128,11 @@ Partial Public Class frmEntradaPedido
         AppData.ScreenHelper.ReducirResolucion(Me)
     End Sub
 
-    ''' <summary>
-    ''' Despite its name, this handler sets LabelHoverThree, the same label that MouseLeave sets
-    ''' below. It runs on every pointer move over the button.
-    ''' </summary>
-    Private Sub ShowLabelTwoOnMouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonReduceResolution.MouseMove
+    Private Sub ShowLabelThreeOnMouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonReduceResolution.MouseMove
         LabelHoverThree.Visible = ColumnOffsets.GetFlagValue(3820) <> 0
     End Sub
 
-    Private Sub ShowLabelThreeOnClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonReduceResolution.MouseLeave
+    Private Sub HideLabelThreeOnLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonReduceResolution.MouseLeave
         LabelHoverThree.Visible = ColumnOffsets.GetFlagValue(3824) <> 0
     End Sub
 
