@@ -25,7 +25,7 @@ Partial Public Class frmEntradaPedido
                   "t.terID = c.cliente and " &
                   "M.marca = t.terID and " &
                   "v.vig1Codigo = M.vig1Codigo and " &
-                  "m.tercero = " & CStr(_orderNumber)
+                  "m.tercero = " & _orderNumber
         DR = _dbConnection.ConsultaBD_DataTableReader(Sql)
         ' Only the first row is used. With no rows, the codes and reference stay empty and the
         ' ship date stays today.
@@ -58,14 +58,14 @@ Partial Public Class frmEntradaPedido
 
         ' Export stops if either reference is blank, checked after trimming.
         If DestinatarioReferencia.Trim.Length = 0 OrElse RemitenteReferencia.Trim.Length = 0 Then
-            Dim result2 As DialogResult = MessageBox.Show("No puede realizarse la exportación sin referencia para el remitente ni para el destinatario", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("No puede realizarse la exportación sin referencia para el remitente ni para el destinatario", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
 
         Dim salida As New List(Of String)
 
         ' Cabecera
-        salida.Add("CAB" & FormatTextField(DestinatarioReferencia, 25) & FormatTextField(RemitenteReferencia, 25) & "")
+        salida.Add("CAB" & FormatTextField(DestinatarioReferencia, 25) & FormatTextField(RemitenteReferencia, 25))
         salida.Add("""DIS""" &
              FormatTextField(DestinatarioCodigo, 25) &
              FormatTextField(RemitenteCodigo, 25) &
@@ -85,7 +85,7 @@ Partial Public Class frmEntradaPedido
         Dim Cantidad As Integer
         Dim Peso As Decimal
 
-        Sql = "call sp_ParametrizacionDeRutas(" & CStr(_orderNumber) & ")"
+        Sql = "call sp_ParametrizacionDeRutas(" & _orderNumber & ")"
         DR = _dbConnection.ConsultaBD_DataTableReader(Sql)
 
         While DR.Read = True
@@ -100,11 +100,11 @@ Partial Public Class frmEntradaPedido
             ' before each early exit, and nothing is written to a file.
             If Cantidad < 1 OrElse Cantidad > 9999 Then
                 DR.Close()
-                Dim result1 As DialogResult = MessageBox.Show("Formato no válido para la cantidad en un registro del archivo. No puede realizarse la exportación.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show("Formato no válido para la cantidad en un registro del archivo. No puede realizarse la exportación.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             ElseIf Peso < 0 OrElse Peso > 99.99999D Then
                 DR.Close()
-                Dim result1 As DialogResult = MessageBox.Show("Formato no válido para el peso en un registro del archivo. No puede realizarse la exportación.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show("Formato no válido para el peso en un registro del archivo. No puede realizarse la exportación.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If
 
@@ -120,7 +120,7 @@ Partial Public Class frmEntradaPedido
             ' When name, surname and postal code are all blank, an OBS record carrying the code
             ' follows the DET record.
             If nombre.Trim.Length = 0 AndAlso apellidos.Trim.Length = 0 AndAlso DirCodigoPostal.Trim.Length = 0 Then
-                salida.Add("""OBS""" & FormatTextField("" & Codigo, 75))
+                salida.Add("""OBS""" & FormatTextField(Codigo, 75))
             End If
         End While
         DR.Close()
@@ -155,7 +155,7 @@ Partial Public Class frmEntradaPedido
         ' 1) Sustituye comas y saltos de línea por espacios
         ' 2) Trunca a n caracteres
         ' 3) Rellena por la derecha hasta n caracteres
-        Dim t = (If(s, "").Replace(",", " ").Replace(vbLf, " ").Trim)
+        Dim t = If(s, "").Replace(",", " ").Replace(vbLf, " ").Trim
         If t.Length > n Then t = t.Substring(0, n)
         Return t.PadRight(n)
     End Function

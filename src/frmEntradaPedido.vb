@@ -109,7 +109,7 @@ Partial Public Class frmEntradaPedido
 
         ' Scales only when the window state, as an integer, matches this flag value. In any other
         ' state, _lastWidth and _lastHeight are left unchanged.
-        If CInt(Me.WindowState) = ColumnOffsets.GetFlagValue(3812) Then
+        If Me.WindowState = ColumnOffsets.GetFlagValue(3812) Then
             iLongitud = Me.Width
             iAltura = Me.Height
 

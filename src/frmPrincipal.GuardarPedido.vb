@@ -66,7 +66,7 @@ Partial Public Class frmPrincipal
                             If m.dImporte > ColumnOffsets.GetNumber(9648) Then
                                 query2 = StringTable.GetString(27621) & idPedidoId & StringTable.GetString(14175)
                                 query2 = query2 & StringTable.GetString(27636) & r.Cells.Item(StringTable.GetString(24833)).Value & StringTable.GetString(14175)
-                                query2 = query2 & StringTable.GetString(14371) & CStr(AppData.ObtenerCodigoFraccion(_database, CLng(m.sCodigo), m.sTarifa)) & StringTable.GetString(14175)
+                                query2 = query2 & StringTable.GetString(14371) & AppData.ObtenerCodigoFraccion(_database, CLng(m.sCodigo), m.sTarifa) & StringTable.GetString(14175)
                                 query2 = query2 & StringTable.GetString(27655) & idPedido & StringTable.GetString(14175)
                                 Dim queryMenu As String = StringTable.GetString(27664) & m.dImporte & StringTable.GetString(14175)
                                 queryMenu = queryMenu & StringTable.GetString(27704) & m.sTarifa & StringTable.GetString(14175)

@@ -26,7 +26,6 @@ Partial Public Class frmPrincipal
 
         oConex.GrabacionBD(StringTable.GetString(11672))
 
-        Dim reg As Integer
         For Each fila As DataGridViewRow In Me.OrdersGrid.Rows
             If fila.Cells(StringTable.GetString(22655)).Value.ToString.Length > ColumnOffsets.GetFlagValue(9660) Then
                 If fila.Cells(StringTable.GetString(22644)).Tag Is Nothing Then
@@ -39,7 +38,7 @@ Partial Public Class frmPrincipal
                                          fila.Cells(StringTable.GetString(3371)).Value & StringTable.GetString(13449) &
                                          fila.Cells(StringTable.GetString(22644)).Value & StringTable.GetString(13475) &
                                          fila.Cells(StringTable.GetString(5460)).Value & StringTable.GetString(13482)
-                    reg = oConex.GrabacionBD(sSql)
+                    oConex.GrabacionBD(sSql)
                 Else
                     If AppData.Complementos_Series_Prioridad.Contains(StringTable.GetString(7806)) Or
                         AppData.Complementos_Series_Prioridad.Contains(StringTable.GetString(7827)) Or
@@ -78,7 +77,7 @@ Partial Public Class frmPrincipal
 
         Dim grafico As New frmGrafico
         grafico.crvwGrafico.LocalReport.ReportEmbeddedResource = StringTable.GetString(13487)
-        Dim result = grafico.ShowDialog()
+        grafico.ShowDialog()
         grafico.Dispose()
         _exitStatus = MainFormStore.MainForm
         Me.Close()
