@@ -234,7 +234,7 @@ Partial Public Class InformesDataSet
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
         Public Overrides Function Clone() As Global.System.Data.DataTable
             Dim cln As InformesDataTable = CType(MyBase.Clone,InformesDataTable)
-            cln.InitializeColumns2
+            cln.InitVars
             Return cln
         End Function
         
@@ -246,7 +246,7 @@ Partial Public Class InformesDataSet
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "16.0.0.0")>  _
-        Friend Sub InitializeColumns2()
+        Friend Sub InitVars()
             Me.columnTexto1 = MyBase.Columns("Texto1")
             Me.columnTexto2 = MyBase.Columns("Texto2")
             Me.columnTexto3 = MyBase.Columns("Texto3")
