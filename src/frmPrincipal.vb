@@ -23,7 +23,7 @@ Partial Class frmPrincipal
     Friend WithEvents FooterPanel As Panel
     Friend WithEvents SummaryPanel As Panel
     Friend WithEvents ConfirmCheckBox As CheckBox
-    Friend WithEvents CancelButton As Button
+    Friend Shadows WithEvents CancelButton As Button
     Friend WithEvents SaveButton As Button
     Friend WithEvents ButtonsPanel As Panel
     Friend WithEvents LoadProgressBar As ProgressBar
